@@ -559,7 +559,7 @@ Public Class Form1
 
     ''' <summary>
     ''' The menu is rebuilt on every open so bookmarks saved since the last open appear. It lists
-    ''' the application's bookmark folder and then the user's Favorites.
+    ''' the application's bookmark folder and then the user's Favorites, where the system has one.
     ''' </summary>
     Private Sub MenuItem16_Select(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem16.Select
         MenuItem16.MenuItems.Clear()
@@ -571,6 +571,7 @@ Public Class Form1
 
         Dim f As New MyMenuItem()
         f.FullPath = System.Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        If f.FullPath = "" Then Exit Sub
         CreateMenu(f)
         MenuItem16.MenuItems.Add(f)
     End Sub
