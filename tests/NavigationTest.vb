@@ -3,7 +3,6 @@ Public Class NavigationTest
 
     <Fact>
     Public Sub TypedAddressIsOpenedAndLogged()
-        WriteData("log.txt", "")
         Dim main = OpenMain()
         Navigate(main, "http://example.com/typed")
         Assert.Equal("http://example.com/typed", main.WebBrowser1.LocationURL)

@@ -10,7 +10,6 @@ Public Class SearchTest
 
     <Fact>
     Public Sub GoogleGetsTheWordsAsUtf8AndTheyAreLogged()
-        WriteData("search.txt", "")
         Dim main = OpenMain()
         Search(main, 0, "あA")
         Assert.Equal("http://www.google.co.jp/search?q=%E3%81%82%41", main.WebBrowser1.LocationURL)
@@ -28,7 +27,6 @@ Public Class SearchTest
 
     <Fact>
     Public Sub NoEngineOrNoWordsDoesNothing()
-        WriteData("search.txt", "")
         Dim main = OpenMain()
         main.comGoogle.Text = "words"
         Press(main.comGoogle, Keys.Enter)
@@ -40,8 +38,6 @@ Public Class SearchTest
 
     <Fact>
     Public Sub LogStopKeepsBothLogsUnchanged()
-        WriteData("log.txt", "")
-        WriteData("search.txt", "")
         Dim main = OpenMain()
         main.chkLog.Checked = True
         Navigate(main, "http://example.com/unlogged")
