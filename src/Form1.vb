@@ -259,7 +259,7 @@ Public Class Form1
         FileOpen(3, fName, OpenMode.Input)
         While Not EOF(3)
             i = i + 1
-            Input(3, log(i))
+            log(i) = LineInput(3)
             Blog(i) = log(i)
         End While
         FileClose(3)
@@ -412,7 +412,7 @@ Public Class Form1
         On Error Resume Next
         While Not EOF(8)
             t = t + 1
-            Input(8, searchlog(t))
+            searchlog(t) = LineInput(8)
             searchBlog(t) = searchlog(t)
         End While
         FileClose(8)
@@ -519,7 +519,7 @@ Public Class Form1
     Private Sub addPath_Click(ByVal sender As Object, ByVal e As EventArgs)
         fName = DirectCast(sender, MyMenuItem).FullPath
         ' Internet shortcut files are parsed for the text after the last "URL=". It is written to
-        ' mid.txt in code page 932 and read back with Input, which keeps only the first field.
+        ' mid.txt in code page 932 and read back with LineInput, which keeps only the first line.
         ' mid.txt is deleted again afterwards.
         If System.IO.Path.GetExtension(fName) = ".url" Then
             System.IO.File.Delete(GetAppPath() + "\mid.txt")
@@ -536,7 +536,7 @@ Public Class Form1
             sw.WriteLine(stResult)
             sw.Close()
             FileOpen(8, GetAppPath() + "\mid.txt", OpenMode.Input)
-            Input(8, book)
+            book = LineInput(8)
             FileClose(8)
             comUrl.Text = book
             WebBrowser1.Navigate(book)

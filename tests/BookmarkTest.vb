@@ -24,7 +24,7 @@ Public Class BookmarkTest
     <Fact>
     Public Sub MenuListsTheBookmarkFolderAndOpensItsEntries()
         Directory.CreateDirectory(Path.Combine(AppDir, "bookmark", "news"))
-        WriteLines("bookmark/news/Site.url", "[InternetShortcut]", "URL=http://example.com/shortcut")
+        WriteLines("bookmark/news/Site.url", "[InternetShortcut]", "URL=http://example.com/shortcut?a,b")
         WriteLines("bookmark/Saved", """http://example.com/saved""")
         Dim main = OpenMain()
 
@@ -33,7 +33,7 @@ Public Class BookmarkTest
         Assert.Equal({"news", "Saved"}, folder.MenuItems.Cast(Of MenuItem).Select(Function(item) item.Text))
         folder.MenuItems(0).MenuItems(0).PerformClick()
         WaitForLoad(main)
-        Assert.Equal("http://example.com/shortcut", main.WebBrowser1.LocationURL)
+        Assert.Equal("http://example.com/shortcut?a,b", main.WebBrowser1.LocationURL)
         folder.MenuItems(1).PerformClick()
         WaitForLoad(main)
         Assert.Equal("http://example.com/saved", main.WebBrowser1.LocationURL)
