@@ -95,8 +95,9 @@ Partial Public Class config
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         x = tbForm.Text
         y = tbFont.Text
-        ' Int floors the parsed number, so "12.7" gives 12.
-        logC = Int(tbLog.Text)
+        ' Int floors the parsed number, so "12.7" gives 12. A box that holds no number keeps the
+        ' count read from conf.txt.
+        If IsNumeric(tbLog.Text) Then logC = Int(tbLog.Text)
         If (chkHome.Checked) Then
             chk1 = 1
         Else chk1 = 0

@@ -32,6 +32,12 @@ Public Class ConfigTest
         Dim restarted = OpenMain()
         Assert.Equal({"Black", "White", "5", "True", "http://example.com/new", ""},
                      {restarted.BackColor.Name, restarted.ForeColor.Name, CStr(restarted.logC), CStr(restarted.chkLog.Checked), restarted.home, restarted.WebBrowser1.LocationURL})
+
+        ' A count box that holds no number keeps the count.
+        options = OpenOptions(restarted)
+        options.tbLog.Text = ""
+        options.cmdSave.PerformClick()
+        Assert.Equal(5, restarted.logC)
     End Sub
 
     <Fact>
