@@ -126,12 +126,12 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Each completed navigation writes its URL to nwindow.txt, waits 1.5 seconds, then clears the
-    ''' file. Form1_Load opens whatever URL it finds there, so an instance started within that
-    ''' window opens this page. Clearing the file lets later plain starts fall back to the home
-    ''' page.
+    ''' Each completed navigation writes its URL to nwindow.txt, waits 1.5 seconds without holding
+    ''' up the window, then clears the file. Form1_Load opens whatever URL it finds there, so an
+    ''' instance started within that window opens this page. Clearing the file lets later plain
+    ''' starts fall back to the home page.
     ''' </summary>
-    Private Sub WebBrowser1_NavigateComplete2(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NavigateComplete2Event) Handles WebBrowser1.NavigateComplete2
+    Private Async Sub WebBrowser1_NavigateComplete2(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_NavigateComplete2Event) Handles WebBrowser1.NavigateComplete2
         Me.Text = WebBrowser1.LocationName
         comUrl.Text = WebBrowser1.LocationURL
         fName = GetAppPath() + "\nwindow.txt"
@@ -139,9 +139,10 @@ Public Class Form1
         FileOpen(7, fName, OpenMode.Output)
         WriteLine(7, nwindow)
         FileClose(7)
-        System.Threading.Thread.Sleep(1500)
+        Await System.Threading.Tasks.Task.Delay(1500)
+        ' Other handlers may have reused fName during the wait.
         nwindow = ""
-        FileOpen(7, fName, OpenMode.Output)
+        FileOpen(7, GetAppPath() + "\nwindow.txt", OpenMode.Output)
         WriteLine(7, nwindow)
         FileClose(7)
         pBar1.Value = 0

@@ -29,6 +29,8 @@ Public Class ConfigTest
         Assert.Equal("http://example.com/new", main.home)
         Assert.True(main.chkLog.Checked)
 
+        ' Started once the first window's address is no longer handed over.
+        Pump(Function() ReadData("nwindow.txt") = """""" & vbCrLf)
         Dim restarted = OpenMain()
         Assert.Equal({"Black", "White", "5", "True", "http://example.com/new", ""},
                      {restarted.BackColor.Name, restarted.ForeColor.Name, CStr(restarted.logC), CStr(restarted.chkLog.Checked), restarted.home, restarted.WebBrowser1.LocationURL})

@@ -53,11 +53,10 @@ Public Class NavigationTest
     <Fact>
     Public Sub TitleAndAddressFollowThePageWhichIsHandedOverForAMoment()
         Dim main = OpenMain()
-        Dim handedOver = Watch(Function() ReadData("nwindow.txt").Contains("http://example.com/page"))
         main.WebBrowser1.Navigate("http://example.com/page")
-        WaitForLoad(main)
-        Assert.True(handedOver.Result)
-        Assert.Equal("""""" & vbCrLf, ReadData("nwindow.txt"))
+        ' The window goes on while the address is held.
+        Assert.True(Pump(Function() ReadData("nwindow.txt").Contains("http://example.com/page")))
+        Assert.True(Pump(Function() ReadData("nwindow.txt") = """""" & vbCrLf))
         Assert.Equal("http://example.com/page", main.Text)
         Assert.Equal("http://example.com/page", main.comUrl.Text)
     End Sub
