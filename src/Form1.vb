@@ -122,7 +122,7 @@ Public Class Form1
     Private Sub WebBrowser1_DownloadComplete(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebBrowser1.DownloadComplete
         Me.Text = WebBrowser1.LocationName
         comUrl.Text = WebBrowser1.LocationURL
-        If comUrl.Text = "abput:blank" Then Me.Text = "about:blank"
+        If comUrl.Text = "about:blank" Then Me.Text = "about:blank"
     End Sub
 
     ''' <summary>
@@ -146,7 +146,7 @@ Public Class Form1
         WriteLine(7, nwindow)
         FileClose(7)
         pBar1.Value = 0
-        If comUrl.Text = "abput:blank" Then Me.Text = "about:blank"
+        If comUrl.Text = "about:blank" Then Me.Text = "about:blank"
     End Sub
 
     ''' <summary>
