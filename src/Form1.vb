@@ -24,10 +24,7 @@ Public Class Form1
     Dim y As String
     Dim x As String
     Dim c As Integer
-    Dim r As String
     Dim q As String
-    Dim m As String
-    Dim n As String
     Dim p As String
     Dim book As String
     Dim google As String
@@ -287,12 +284,10 @@ Public Class Form1
         ' Half-width ":" and "/" in the page title are swapped for full-width ones so the title
         ' can serve as a file name.
         While InStr(p, ":") > 0
-            m = CStr(InStr(p, ":"))
-            Mid(p, CInt(m), 1) = "："
+            Mid(p, InStr(p, ":"), 1) = "："
         End While
         While InStr(p, "/") > 0
-            n = CStr(InStr(p, "/"))
-            Mid(p, CInt(n), 1) = "／"
+            Mid(p, InStr(p, "/"), 1) = "／"
         End While
 
         Dim objDlg As New SaveFileDialog
@@ -347,8 +342,7 @@ Public Class Form1
                 q = System.BitConverter.ToString(utf8Bytes)
                 q = "%" & q
                 While InStr(q, "-") > 0
-                    r = CStr(InStr(q, "-"))
-                    Mid(q, CInt(r), 1) = "%"
+                    Mid(q, InStr(q, "-"), 1) = "%"
                 End While
                 WebBrowser1.Navigate("http://www.google.co.jp/search?q=" + q)
                 tmr.Enabled = True
@@ -357,8 +351,7 @@ Public Class Form1
                 q = System.BitConverter.ToString(eucBytes)
                 q = "%" & q
                 While InStr(q, "-") > 0
-                    r = CStr(InStr(q, "-"))
-                    Mid(q, CInt(r), 1) = "%"
+                    Mid(q, InStr(q, "-"), 1) = "%"
                 End While
                 WebBrowser1.Navigate("http://search.yahoo.co.jp/bin/query?p=" + q)
                 tmr.Enabled = True
@@ -367,8 +360,7 @@ Public Class Form1
                 q = System.BitConverter.ToString(gooBytes)
                 q = "%" & q
                 While InStr(q, "-") > 0
-                    r = CStr(InStr(q, "-"))
-                    Mid(q, CInt(r), 1) = "%"
+                    Mid(q, InStr(q, "-"), 1) = "%"
                 End While
                 WebBrowser1.Navigate("http://search.goo.ne.jp/web.jsp?TAB=&MT=" + q)
                 tmr.Enabled = True
@@ -377,8 +369,7 @@ Public Class Form1
                 q = System.BitConverter.ToString(infoBytes)
                 q = "%" & q
                 While InStr(q, "-") > 0
-                    r = CStr(InStr(q, "-"))
-                    Mid(q, CInt(r), 1) = "%"
+                    Mid(q, InStr(q, "-"), 1) = "%"
                 End While
                 WebBrowser1.Navigate("http://www.infoseek.co.jp/ITitles?lk=noframes&qt=" + q)
                 tmr.Enabled = True
