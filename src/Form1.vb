@@ -443,7 +443,6 @@ Public Class Form1
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        Dim f As New Form
         ' A new window is a new process of this executable. It opens the home page unless
         ' nwindow.txt holds a URL.
         System.Diagnostics.Process.Start(GetAppPath() + "\LightlyPeruse.exe")
