@@ -492,9 +492,9 @@ Public Class Form1
     ''' </summary>
     Public Sub CreateMenu(ByRef ParentMenu As MyMenuItem)
         Dim item As MyMenuItem = Nothing
-        For Each file As String In System.IO.Directory.GetDirectories(ParentMenu.FullPath)
+        For Each folder As String In System.IO.Directory.GetDirectories(ParentMenu.FullPath)
             item = New MyMenuItem()
-            item.FullPath = file
+            item.FullPath = folder
             CreateMenu(item)
             ParentMenu.MenuItems.Add(item)
         Next
