@@ -9,7 +9,6 @@ Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region " ﾌｫｰﾑで自動生成されたコード "
-    Dim urlstr As String
     Dim chk1 As Integer
     Dim chk2 As Integer
     Public logC As Integer
@@ -519,8 +518,7 @@ Public Class Form1
 
             'すべて読み込む
             Dim stResult As String = sr.ReadToEnd()
-            urlstr = stResult.LastIndexOf("URL=")
-            stResult = stResult.Substring(CInt(urlstr) + 4)
+            stResult = stResult.Substring(stResult.LastIndexOf("URL=") + 4)
             sr.Close()
             Dim sw As New System.IO.StreamWriter(GetAppPath() + "\mid.txt", False, _
                System.Text.Encoding.GetEncoding(932))
