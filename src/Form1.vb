@@ -150,7 +150,7 @@ Public Class Form1
     ''' by 1 per tick. On reaching 1999 it jumps back to 500 the first time and to 1000 after that,
     ''' so it keeps moving without ever filling.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr.Tick
+    Private Sub tmr_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmr.Tick
         If WebBrowser1.Busy = False Then
             ' Once loading ends, the bar is shown full for one second and then reset. bar is set
             ' back to 0 so the next load restarts from 500.
